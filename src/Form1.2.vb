@@ -130,8 +130,8 @@ Partial Public Class Form1
                 Else
 
                     ' This is the same split as in profile 1, but controlled by
-                    ' blToggleDownVolume. Both branches share the scratch files, the alias fields
-                    ' and intToggleUpDJSleepTime.
+                    ' blToggleDownVolume. Both branches share the scratch files and the alias
+                    ' fields; this profile waits intToggleDownDJSleepTime.
                     If blToggleDownVolume = False Then
 
                         If intPotValue >= intPotRotationTest Then
@@ -165,7 +165,7 @@ Partial Public Class Form1
                                 mciSendString(strPOTup3, strPOTup4, 0, 0)
                             End If
 
-                            Threading.Thread.Sleep(intToggleUpDJSleepTime)
+                            Threading.Thread.Sleep(intToggleDownDJSleepTime)
                             Dim strPOTupOff As String = "close " & IntmciSendStringPOTdownAlias
                             Dim strPOTupOffsucks2 As String = Nothing
                             mciSendString(strPOTupOff, strPOTupOffsucks2, 0, 0)
@@ -184,7 +184,7 @@ Partial Public Class Form1
                                 mciSendString(strPOTdown3, strPOTdown4, 0, 0)
                             End If
 
-                            Threading.Thread.Sleep(intToggleUpDJSleepTime)
+                            Threading.Thread.Sleep(intToggleDownDJSleepTime)
                             Dim strPOTdownOff As String = "close " & IntmciSendStringPOTupAlias
                             Dim strPOTdownOffsucks2 As String = Nothing
                             mciSendString(strPOTdownOff, strPOTdownOffsucks2, 0, 0)
@@ -510,7 +510,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub SerialPort1_DataReceived(sender As Object, e As System.IO.Ports.SerialDataReceivedEventArgs)
+    Private Sub SerialPort1_DataReceived(sender As Object, e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
 
         Try
             If SerialPort1.IsOpen Then

@@ -5,12 +5,6 @@ Imports System.Management
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The WM_APPCOMMAND command value for volume up.
-    ''' </summary>
-    Private Const APPCOMMAND_VOLUME_UP As Integer = 10
-
-
 #Region "Functions"
 
     Private Sub FncOpenPort1()
@@ -130,7 +124,7 @@ Partial Public Class Form1
     ''' Live programming mode is checked first and returns, so test mode runs only when live
     ''' programming is off. If neither picture box is visible, nothing happens.
     ''' </summary>
-    Private Sub Button1A_Click(sender As Object, e As EventArgs)
+    Private Sub Button1A_Click(sender As Object, e As EventArgs) Handles Button1A.Click
 
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
             ' Form2 is the default instance and keeps its state between openings, so all choices
@@ -208,7 +202,7 @@ Partial Public Class Form1
     ''' Polls WMI on every tick. Each tick either records one disconnect or one reconnect, but not a
     ''' change that happens again and again.
     ''' </summary>
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
         Try
 
@@ -342,7 +336,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As EventArgs)
+    Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As EventArgs) Handles NotifyIcon1.BalloonTipClicked
 
         ' WindowState is converted to Boolean. Normal is 0 and so counts as False, while Minimized
         ' or Maximized counts as True and restores the window.
@@ -364,7 +358,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub MinimizeToSystemTrayToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MinimizeToSystemTrayToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MinimizeToSystemTrayToolStripMenuItem.Click
         FncMinimizeAndSendToTray()
     End Sub
 
@@ -379,7 +373,7 @@ Partial Public Class Form1
         Me.Visible = False
     End Sub
 
-    Private Sub ExitAppToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ExitAppToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitAppToolStripMenuItem.Click
 
         ' Confirmation if they want to quit
 
@@ -399,7 +393,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button2A_Click(sender As Object, e As EventArgs)
+    Private Sub Button2A_Click(sender As Object, e As EventArgs) Handles Button2A.Click
 
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
 
@@ -459,7 +453,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button3A_Click(sender As Object, e As EventArgs)
+    Private Sub Button3A_Click(sender As Object, e As EventArgs) Handles Button3A.Click
 
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
 
@@ -520,7 +514,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button4A_Click(sender As Object, e As EventArgs)
+    Private Sub Button4A_Click(sender As Object, e As EventArgs) Handles Button4A.Click
 
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
 
@@ -582,7 +576,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button5A_Click(sender As Object, e As EventArgs)
+    Private Sub Button5A_Click(sender As Object, e As EventArgs) Handles Button5A.Click
 
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
 
@@ -643,7 +637,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button6A_Click(sender As Object, e As EventArgs)
+    Private Sub Button6A_Click(sender As Object, e As EventArgs) Handles Button6A.Click
 
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
 

@@ -2,7 +2,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     'click event handler:
-    Private Sub Button7A_Click(sender As Object, e As EventArgs)
+    Private Sub Button7A_Click(sender As Object, e As EventArgs) Handles Button7A.Click
         'This part determines the current mode, and then if programming mode is selected then go into settings for them to program the button.
         'if test button mode is then read ini / run this button
         If LiveProgrammingModeToolStripMenuItem.Checked = True Then
@@ -58,7 +58,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox2_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
 
         ' The profile is held in two places. blToggleUp is read by FncCheckProgrammingForUpButtons
         ' and picture visibility by the button handlers, so both must change together before the
@@ -257,7 +257,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         'hide picture 1 and show picture 2 as per a up/down toggle switch.
         blToggleUp = False
         PictureBox1.Visible = False
@@ -266,7 +266,7 @@ Partial Public Class Form1
         FncCheckProgrammingForUpButtons()
     End Sub
 
-    Private Sub OnlineSupportToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OnlineSupportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OnlineSupportToolStripMenuItem.Click
         Process.Start("https://www.vendor.example")
 
     End Sub
@@ -274,7 +274,7 @@ Partial Public Class Form1
         Return System.Threading.Tasks.Task.Delay(millisecondsDelay)
     End Function
 
-    Private Sub ExitKeyPadManagerAppToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ExitKeyPadManagerAppToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitKeyPadManagerAppToolStripMenuItem.Click
         Const message As String = "Are you sure you want to shut down the KeyPad Macro Manager application? The USB macro keypad will only work if this application is running."
         Const caption As String = "Are you sure you want to shut down KeyPad Macro Manager?"
         Dim result As DialogResult = MessageBox.Show(message, caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -287,7 +287,7 @@ Partial Public Class Form1
             Me.Dispose()
         End If
     End Sub
-    Private Sub KeyPadProgramButtonsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub KeyPadProgramButtonsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KeyPadProgramButtonsToolStripMenuItem.Click
         If Me.WindowState <> FormWindowState.Normal Then
             Me.Visible = True
             Me.WindowState = FormWindowState.Normal
@@ -318,7 +318,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub BackupSettingsFileToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub BackupSettingsFileToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles BackupSettingsFileToolStripMenuItem1.Click
         Try
             SaveFileDialog1.Title = "Select The Backup Location to Save the Action File To"
             SaveFileDialog1.FileName = "KeyPadActions.ini"
@@ -336,7 +336,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub RestoreSettingsFileToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub RestoreSettingsFileToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles RestoreSettingsFileToolStripMenuItem1.Click
         Try
             OpenFileDialog1.Title = "Select The Action File To Restore From"
             OpenFileDialog1.Filter = "Action Files (*.ini*)|*.ini"
@@ -567,18 +567,18 @@ Partial Public Class Form1
     ''' <summary>
     ''' The two modes are kept exclusive. Button7A_Click does nothing when neither is checked.
     ''' </summary>
-    Private Sub TestButtonModeToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TestButtonModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TestButtonModeToolStripMenuItem.Click
         LiveProgrammingModeToolStripMenuItem.Checked = False
         TestButtonModeToolStripMenuItem.Checked = True
     End Sub
 
-    Private Sub LiveProgrammingModeToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LiveProgrammingModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LiveProgrammingModeToolStripMenuItem.Click
         LiveProgrammingModeToolStripMenuItem.Checked = True
         TestButtonModeToolStripMenuItem.Checked = False
     End Sub
 
 
-    Private Sub ShowSystemTrayActionTextToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ShowSystemTrayActionTextToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowSystemTrayActionTextToolStripMenuItem.Click
         Try
             'change ini file value
             Dim strFileName As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\KeyPad Macro Manager\KeyPadSettings.ini"
@@ -600,7 +600,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Timer2_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         Dim rdm As Random = New Random
         ' Random.Next excludes its upper bound, so each coordinate falls between 1 and 999.
         SetCursorPos(rdm.Next(1, 1000), rdm.Next(1, 1000))

@@ -22,7 +22,7 @@ Partial Public Class Form1
     ''' The on/off state is held only in the menu text. These strings must match exactly the text
     ''' set here and in the edit handler, including the current seconds value.
     ''' </summary>
-    Private Sub ActivateMouseJigglerToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ActivateMouseJigglerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActivateMouseJigglerToolStripMenuItem.Click
         If ActivateMouseJigglerToolStripMenuItem.Text = "Activate Mouse Jiggler - " & strMouseJiggler & " Second Timer" Then
             ' For example, "45" gives 45000 ms. CInt rounds decimals, so "2.5" gives 2. A value
             ' that rounds to 0 makes Interval throw, because a Forms timer needs at least 1 ms.
@@ -42,11 +42,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
         System.Windows.Forms.MessageBox.Show("Each Windows user on this PC has their own User Settings, Action file, and Button Behavior file, and yours can be found here: " & Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\KeyPad Macro Manager", "KeyPad Macro Manager - Settings File Info")
     End Sub
 
-    Private Sub BackupSettingsFileToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BackupSettingsFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BackupSettingsFileToolStripMenuItem.Click
         Try
 
 
@@ -65,7 +65,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub RestoreSettingsFileToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RestoreSettingsFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RestoreSettingsFileToolStripMenuItem.Click
         Try
             OpenFileDialog1.Title = "Select The Settings File To Restore From"
             OpenFileDialog1.Filter = "Settings Files (*.ini*)|*.ini"
@@ -120,7 +120,7 @@ Partial Public Class Form1
         End Using
     End Sub
 
-    Private Sub AllowSynchronouslyToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AllowSynchronouslyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AllowSynchronouslyToolStripMenuItem.Click
         Dim settingsFilePath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "KeyPad Macro Manager", "KeyPadSettings.ini")
         Dim lines As String() = File.ReadAllLines(settingsFilePath)
 
@@ -138,7 +138,7 @@ Partial Public Class Form1
         AllowSynchronouslyToolStripMenuItem.Checked = allowSynchronousSound
     End Sub
 
-    Private Sub BackupButtonBehaviorFileToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BackupButtonBehaviorFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BackupButtonBehaviorFileToolStripMenuItem.Click
         Try
 
 
@@ -156,7 +156,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub RestoreButtonBehaviorFileToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RestoreButtonBehaviorFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RestoreButtonBehaviorFileToolStripMenuItem.Click
         Try
             OpenFileDialog1.Title = "Select The Button Behavior File To Restore From"
             OpenFileDialog1.Filter = "Button Behavior Files (*.ini*)|*.ini"
@@ -174,7 +174,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub EditMouseJigglerTimeToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EditMouseJigglerTimeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditMouseJigglerTimeToolStripMenuItem.Click
         ' Use the InputBox function to get the text from the user
         Try
             Dim userInput As String = InputBox("Enter the number of seconds for the mouse jiggler timer.",
@@ -205,7 +205,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub AboutToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub AboutToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem1.Click
         'Check if the port name has been found
         If Len(strPortName) > 0 Then
             MessageBox.Show("KeyPad Macro Manager - v. " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision & " - USB Device Model: " & strModelNumber & ", and connected on: " & strPortName & ". For more information visit us at www.keypadvendor.example", "About Keypad Macro Manager")
@@ -215,7 +215,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
         ' The visible picture decides whether the up or the down knob settings open. If neither
         ' picture is visible, nothing opens.
         If PictureBox1.Visible = True Then
@@ -313,11 +313,11 @@ Partial Public Class Form1
         Return CInt(CDbl(((value - fromLow) * (toHigh - toLow))) / CDbl((fromHigh - fromLow)) + CDbl(toLow))
     End Function
 
-    Private Sub DJScratchingRadomEntryPointsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DJScratchingRadomEntryPointsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DJScratchingRadomEntryPointsToolStripMenuItem.Click
         UpdateDJScratchingEntryType("random")
     End Sub
 
-    Private Sub DJScratchingToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DJScratchingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DJScratchingMappedToolStripMenuItem.Click
         UpdateDJScratchingEntryType("mapped")
     End Sub
 
@@ -352,7 +352,7 @@ Partial Public Class Form1
         Debug.Print("count up bottom")
     End Sub
 
-    Private Sub PictureBox4_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
         ' The visible picture decides whether the up or the down knob settings open. If neither
         ' picture is visible, nothing opens.
         If PictureBox1.Visible = True Then
@@ -374,13 +374,13 @@ Partial Public Class Form1
     ''' Each tick picks the next interval between 10000 and 29999 ms. The cursor moves to absolute
     ''' screen coordinates from 1 to 999 on each axis.
     ''' </summary>
-    Private Sub Timer3_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
         'mouse jiggler
         Timer3.Interval = random.Next(10000, 30000)
         SetCursorPos(random.Next(1, 1000), random.Next(1, 1000))
     End Sub
 
-    Private Sub ActivateMouseJigglerRandom2030SecondTimerToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ActivateMouseJigglerRandom2030SecondTimerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActivateMouseJigglerRandom2030SecondTimerToolStripMenuItem.Click
         ' The state is kept in the menu text, as with the fixed jiggler, so the activate and
         ' deactivate strings must match exactly.
         If ActivateMouseJigglerRandom2030SecondTimerToolStripMenuItem.Text = "Activate Mouse Jiggler - Random 10-30 Second Timer" Then
@@ -398,7 +398,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub SupressSaveJobMessagesToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SupressSaveJobMessagesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SupressSaveJobMessagesToolStripMenuItem.Click
         Try
             Dim settingsFilePath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\KeyPad Macro Manager\KeyPadSettings.ini"
             Dim lines As String() = File.ReadAllLines(settingsFilePath)
