@@ -1,0 +1,10 @@
+#!/usr/bin/env bash
+# Builds the stand-ins into the program's output folder (the first argument): the native
+# libuser32.so and libwinmm.so, the LD_PRELOAD library libptymodem.so, and nircmd.exe.
+set -eu
+out=${1:?usage: stubs/build.sh OUTPUT_FOLDER}
+here=$(cd "$(dirname "$0")" && pwd)
+gcc -shared -fPIC -O2 -o "$out/libuser32.so" "$here/user32.c"
+gcc -shared -fPIC -O2 -o "$out/libwinmm.so" "$here/winmm.c"
+gcc -shared -fPIC -O2 -o "$out/libptymodem.so" "$here/ptymodem.c" -ldl
+dotnet build "$here/NirCmd/NirCmd.vbproj" -nologo -v q -o "$out"
