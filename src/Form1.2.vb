@@ -53,7 +53,9 @@ Partial Public Class Form1
 
                         If blTurnPOTUp Then
                             Dim strPOTup As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTupAlias, strDJScratchForwardFile)
-                            Dim strPOTup2 As String = Nothing
+                            ' The return buffers are empty strings, not Nothing: Mono copies a buffer back
+                            ' by its length after the call and throws on Nothing.
+                            Dim strPOTup2 As String = ""
                             mciSendString(strPOTup, strPOTup2, 0, 0)
 
                             ' The checked menu item picks random start points. Otherwise the start
@@ -64,14 +66,14 @@ Partial Public Class Form1
                                 ' is 1000..9000 ms. A length of 1 always gives 1. A length below 1
                                 ' makes Next throw, which lands in the knob balloon.
                                 Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(random.Next(1, intDJScratchForwardFileLength) * 1000L)
-                                Dim strPOTup4 As String = Nothing
+                                Dim strPOTup4 As String = ""
                                 mciSendString(strPOTup3, strPOTup4, 0, 0)
                             Else
                                 ' The result of map is taken as seconds and multiplied by 1000 to
                                 ' give milliseconds, which is MCI's default time format for "play
                                 ' from".
                                 Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchForwardFileLength).ToString()) * 1000)
-                                Dim strPOTup4 As String = Nothing
+                                Dim strPOTup4 As String = ""
                                 mciSendString(strPOTup3, strPOTup4, 0, 0)
                             End If
 
@@ -80,26 +82,26 @@ Partial Public Class Form1
                             ' thread, the window is frozen for that time on every knob message.
                             Threading.Thread.Sleep(intToggleUpDJSleepTime)
                             Dim strPOTupOff As String = "close " & IntmciSendStringPOTdownAlias
-                            Dim strPOTupOffsucks2 As String = Nothing
+                            Dim strPOTupOffsucks2 As String = ""
                             mciSendString(strPOTupOff, strPOTupOffsucks2, 0, 0)
                         Else
                             Dim strPOTdown As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTdownAlias, strDJScratchReverseFile)
-                            Dim strPOTdown2 As String = Nothing
+                            Dim strPOTdown2 As String = ""
                             mciSendString(strPOTdown, strPOTdown2, 0, 0)
 
                             If DJScratchingRadomEntryPointsToolStripMenuItem.Checked Then
                                 Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(random.Next(1, intDJScratchReverseFileLength) * 1000L)
-                                Dim strPOTdown4 As String = Nothing
+                                Dim strPOTdown4 As String = ""
                                 mciSendString(strPOTdown3, strPOTdown4, 0, 0)
                             Else
                                 Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchReverseFileLength).ToString()) * 1000)
-                                Dim strPOTdown4 As String = Nothing
+                                Dim strPOTdown4 As String = ""
                                 mciSendString(strPOTdown3, strPOTdown4, 0, 0)
                             End If
 
                             Threading.Thread.Sleep(intToggleUpDJSleepTime)
                             Dim strPOTdownOff As String = "close " & IntmciSendStringPOTupAlias
-                            Dim strPOTdownOffsucks2 As String = Nothing
+                            Dim strPOTdownOffsucks2 As String = ""
                             mciSendString(strPOTdownOff, strPOTdownOffsucks2, 0, 0)
                         End If
                     Else
@@ -152,41 +154,41 @@ Partial Public Class Form1
 
                         If blTurnPOTUp Then
                             Dim strPOTup As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTupAlias, strDJScratchForwardFile)
-                            Dim strPOTup2 As String = Nothing
+                            Dim strPOTup2 As String = ""
                             mciSendString(strPOTup, strPOTup2, 0, 0)
 
                             If DJScratchingRadomEntryPointsToolStripMenuItem.Checked Then
                                 Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(random.Next(1, intDJScratchForwardFileLength) * 1000L)
-                                Dim strPOTup4 As String = Nothing
+                                Dim strPOTup4 As String = ""
                                 mciSendString(strPOTup3, strPOTup4, 0, 0)
                             Else
                                 Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchForwardFileLength).ToString()) * 1000)
-                                Dim strPOTup4 As String = Nothing
+                                Dim strPOTup4 As String = ""
                                 mciSendString(strPOTup3, strPOTup4, 0, 0)
                             End If
 
                             Threading.Thread.Sleep(intToggleDownDJSleepTime)
                             Dim strPOTupOff As String = "close " & IntmciSendStringPOTdownAlias
-                            Dim strPOTupOffsucks2 As String = Nothing
+                            Dim strPOTupOffsucks2 As String = ""
                             mciSendString(strPOTupOff, strPOTupOffsucks2, 0, 0)
                         Else
                             Dim strPOTdown As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTdownAlias, strDJScratchReverseFile)
-                            Dim strPOTdown2 As String = Nothing
+                            Dim strPOTdown2 As String = ""
                             mciSendString(strPOTdown, strPOTdown2, 0, 0)
 
                             If DJScratchingRadomEntryPointsToolStripMenuItem.Checked Then
                                 Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(random.Next(1, intDJScratchReverseFileLength) * 1000L)
-                                Dim strPOTdown4 As String = Nothing
+                                Dim strPOTdown4 As String = ""
                                 mciSendString(strPOTdown3, strPOTdown4, 0, 0)
                             Else
                                 Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchReverseFileLength).ToString()) * 1000)
-                                Dim strPOTdown4 As String = Nothing
+                                Dim strPOTdown4 As String = ""
                                 mciSendString(strPOTdown3, strPOTdown4, 0, 0)
                             End If
 
                             Threading.Thread.Sleep(intToggleDownDJSleepTime)
                             Dim strPOTdownOff As String = "close " & IntmciSendStringPOTupAlias
-                            Dim strPOTdownOffsucks2 As String = Nothing
+                            Dim strPOTdownOffsucks2 As String = ""
                             mciSendString(strPOTdownOff, strPOTdownOffsucks2, 0, 0)
                         End If
                     Else

@@ -40,11 +40,11 @@ Partial Public Class Form1
                     p.WindowStyle = [Enum].Parse(GetType(ProcessWindowStyle), strParts(2))
                     Process.Start(p)
                 Case "WAV"
-                    mciSendString("open """ & strValue & """ alias " & IntmciSendStringAlias, Nothing, 0, 0)
+                    mciSendString("open """ & strValue & """ alias " & IntmciSendStringAlias, "", 0, 0)
                     If AllowSynchronouslyToolStripMenuItem.Checked Then
-                        mciSendString("play " & IntmciSendStringAlias & " wait", Nothing, 0, 0)
+                        mciSendString("play " & IntmciSendStringAlias & " wait", "", 0, 0)
                     Else
-                        mciSendString("play " & IntmciSendStringAlias, Nothing, 0, 0)
+                        mciSendString("play " & IntmciSendStringAlias, "", 0, 0)
                     End If
                     IntmciSendStringAlias += 1
                 Case "DLY"
