@@ -81,6 +81,32 @@ Friend NotInheritable Class KeyPadApp
         Return Path.Combine(strFolder, "stubs")
     End Function
 
+    ''' <summary>Raises a control's or component's event as a user or the system would.</summary>
+    Public Shared Sub Raise(ByVal target As Object, ByVal strOnEvent As String, ByVal e As EventArgs)
+        Dim t As Type = target.GetType()
+        Do Until t.GetMethod(strOnEvent, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly) IsNot Nothing
+            t = t.BaseType
+        Loop
+        t.GetMethod(strOnEvent, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).Invoke(target, New Object() {e})
+    End Sub
+
+    ''' <summary>Writes one line of KeyPadActions.ini, as Form2 saves it.</summary>
+    Public Sub Program(ByVal intLine As Integer, ByVal ParamArray strJobs() As String)
+        Dim strLines() As String = Lines("KeyPadActions.ini")
+        strLines(intLine) = strLines(intLine).Substring(0, strLines(intLine).IndexOf("=") + 1) & String.Join(Form1.strJobSeparator, strJobs)
+        File.WriteAllLines(AppDataFile("KeyPadActions.ini"), strLines)
+    End Sub
+
+    ''' <summary>Waits up to five seconds for a condition that another process or thread makes true.</summary>
+    Public Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until condition()
+            If sw.ElapsedMilliseconds > 5000 Then Return False
+            Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
     ''' <summary>Hands a line to doProcess as SerialPort1_DataReceived does.</summary>
     Public Sub Receive(ByVal strLine As String)
         SetField("spBuffer", strLine & vbCrLf)
@@ -108,7 +134,7 @@ Friend NotInheritable Class KeyPadApp
     ''' its first text box, when given, and clicks the button captioned strButton. The box's text
     ''' is kept in DialogText.
     ''' </summary>
-    Public Sub AnswerDialog(ByVal strButton As String, Optional ByVal strTyped As String = Nothing)
+    Public Sub AnswerDialog(ByVal strButton As String, Optional ByVal strTyped As String = Nothing, Optional ByVal strBox As String = Nothing)
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler tmr.Tick,
             Sub()
@@ -118,7 +144,7 @@ Friend NotInheritable Class KeyPadApp
                     If btn Is Nothing Then Continue For
                     tmr.Stop()
                     DialogText = String.Join(" ", FindControls(Of Control)(frm).Select(Function(c) c.Text)) & " " & frm.Text
-                    If strTyped IsNot Nothing Then FindControls(Of TextBox)(frm).First().Text = strTyped
+                    If strTyped IsNot Nothing Then FindControls(Of Control)(frm).First(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso (strBox Is Nothing OrElse c.Name = strBox)).Text = strTyped
                     btn.PerformClick()
                     Exit For
                 Next

@@ -18,4 +18,28 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub StartFindsTheKeypadOpensItsPortAndSendsStatusAndTheButtonBehaviours()
+        Using app As New KeyPadApp(strPlugIn:="COM7")
+            Assert.EndsWith(" - KeyPad Connected on COM7", app.Form.Text)
+            Assert.StartsWith("KeyPad Macro Manager v. 1.0.0.0", app.Form.Text)
+            Assert.True(app.Form.SerialPort1.IsOpen)
+            Assert.True(KeyPadApp.WaitFor(Function() app.KeypadLog("COM7").Contains(",600")))
+            Assert.Equal("STATUS" & String.Join("", Enumerable.Repeat(",0,600", 14)), app.KeypadLog("COM7"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AShortSettingsFileIsReportedAndTheTwoFallbacksAreChecked()
+        Using app As New KeyPadApp(blStart:=False)
+            Directory.CreateDirectory(Path.GetDirectoryName(app.AppDataFile("KeyPadSettings.ini")))
+            File.WriteAllLines(app.AppDataFile("KeyPadSettings.ini"), {"## header", "ShowSystemTrayActionText=no", "AllowSynchronousSound=no"})
+            app.AnswerDialog("OK")
+            app.Start()
+            Assert.Contains("KeyPadSettings.ini", app.DialogText)
+            Assert.True(app.Form.ShowSystemTrayActionTextToolStripMenuItem.Checked)
+            Assert.True(app.Form.AllowSynchronouslyToolStripMenuItem.Checked)
+        End Using
+    End Sub
+
 End Class
