@@ -61,6 +61,9 @@ Public Class Form2
             strFileType = "EXE"
             Form5.LabelToFillWhenDone = lblSlot.Name.ToLower
             Form5.ShowDialog()
+            ' Form5 disposes itself inside its own modal loop, after which Mono leaves this window
+            ' disabled.
+            Me.Enabled = True
             Exit Sub
         ElseIf RadioButton2.Checked Then
             OpenFileDialog1.Title = "Select a WAV Or MP3 File"
@@ -110,7 +113,7 @@ Public Class Form2
             If Not Form1.SupressSaveJobMessagesToolStripMenuItem.Checked Then
                 MessageBox.Show("Saved " & lstJobs.Count & " job(s) for Button " & intButtonNumber & strAorBLine & ".", "Button Jobs Saved")
             End If
-            Me.Dispose()
+            Me.Close()
         Catch ex As Exception
             MessageBox.Show("An Error Occurred: " & ex.Message, "KeyPadActions.ini - Save Error - Button Editor")
         End Try

@@ -143,7 +143,9 @@ Friend NotInheritable Class KeyPadApp
                     Dim btn As Button = FindControls(Of Button)(frm).FirstOrDefault(Function(b) b.Text.Replace("&", "") = strButton)
                     If btn Is Nothing Then Continue For
                     tmr.Stop()
-                    DialogText = String.Join(" ", FindControls(Of Control)(frm).Select(Function(c) c.Text)) & " " & frm.Text
+                    ' Mono's MessageBox paints its text from a field rather than a label.
+                    DialogText = String.Join(" ", FindControls(Of Control)(frm).Select(Function(c) c.Text)) & " " & frm.Text & " " &
+                        String.Join(" ", frm.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(frm)))
                     If strTyped IsNot Nothing Then FindControls(Of Control)(frm).First(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso (strBox Is Nothing OrElse c.Name = strBox)).Text = strTyped
                     btn.PerformClick()
                     Exit For
@@ -153,6 +155,22 @@ Friend NotInheritable Class KeyPadApp
     End Sub
 
     Public DialogText As String
+
+    ''' <summary>Runs an action in the message loop of a modal window once it is shown.</summary>
+    Public Shared Sub WhenShown(ByVal getWindow As Func(Of Form), ByVal action As Action)
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tmr.Tick,
+            Sub()
+                If Not getWindow().Visible Then Exit Sub
+                tmr.Stop()
+                action()
+            End Sub
+        tmr.Start()
+    End Sub
+
+    Public Shared Sub ClickSlot(ByVal lblSlot As Label, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Raise(lblSlot, "OnMouseClick", New MouseEventArgs(button, 1, 0, 0, 0))
+    End Sub
 
     Private Shared Function FindControls(Of T As Control)(ByVal parent As Control) As List(Of T)
         Dim found As New List(Of T)
