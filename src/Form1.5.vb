@@ -227,6 +227,9 @@ Partial Public Class Form1
             Form4.strTogglePositionWhenOpened = "DOWN"
             Form4.ShowDialog()
         End If
+        ' Form4 disposes itself inside its own modal loop, after which Mono leaves this window
+        ' disabled.
+        Me.Enabled = True
     End Sub
     ''' <summary>
     ''' The argument is a string compared with an integer counter. For "15" the loop skips 15 lines
@@ -364,6 +367,9 @@ Partial Public Class Form1
             Form4.strTogglePositionWhenOpened = "DOWN"
             Form4.ShowDialog()
         End If
+        ' Form4 disposes itself inside its own modal loop, after which Mono leaves this window
+        ' disabled.
+        Me.Enabled = True
     End Sub
 
     Private Sub USBDeviceModelDetectedToolStripMenuItem_Click(sender As Object, e As EventArgs)
