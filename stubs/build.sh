@@ -8,3 +8,6 @@ gcc -shared -fPIC -O2 -o "$out/libuser32.so" "$here/user32.c"
 gcc -shared -fPIC -O2 -o "$out/libwinmm.so" "$here/winmm.c"
 gcc -shared -fPIC -O2 -o "$out/libptymodem.so" "$here/ptymodem.c" -ldl
 dotnet build "$here/NirCmd/NirCmd.vbproj" -nologo -v q -o "$out"
+# Mono names another Mono process after its runtime binary, so the program is started by a copy
+# of the runtime that carries the program's name, and Form1_Load sees a copy already running.
+cp "$(readlink -f "$(command -v mono)")" "$out/WindowsApplication1"
