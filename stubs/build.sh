@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds the stand-ins into the program's output folder (the first argument): the native
-# libuser32.so and libwinmm.so, the LD_PRELOAD library libptymodem.so, and nircmd.exe.
+# libuser32.so and libwinmm.so, the LD_PRELOAD library libptymodem.so, nircmd.exe and
+# SerialPortEvents.exe, which starts the program.
 set -eu
 out=${1:?usage: stubs/build.sh OUTPUT_FOLDER}
 here=$(cd "$(dirname "$0")" && pwd)
@@ -8,6 +9,8 @@ gcc -shared -fPIC -O2 -o "$out/libuser32.so" "$here/user32.c"
 gcc -shared -fPIC -O2 -o "$out/libwinmm.so" "$here/winmm.c"
 gcc -shared -fPIC -O2 -o "$out/libptymodem.so" "$here/ptymodem.c" -ldl
 dotnet build "$here/NirCmd/NirCmd.vbproj" -nologo -v q -o "$out"
+dotnet build "$here/SerialPortEvents/SerialPortEvents.vbproj" -nologo -v q -o "$out"
 # Mono names another Mono process after its runtime binary, so the program is started by a copy
-# of the runtime that carries the program's name, and Form1_Load sees a copy already running.
-cp "$(readlink -f "$(command -v mono)")" "$out/WindowsApplication1"
+# of the runtime that carries the name of the module it runs, and Form1_Load sees a copy already
+# running.
+cp "$(readlink -f "$(command -v mono)")" "$out/SerialPortEvents"
