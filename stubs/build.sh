@@ -12,5 +12,7 @@ dotnet build "$here/NirCmd/NirCmd.vbproj" -nologo -v q -o "$out"
 dotnet build "$here/SerialPortEvents/SerialPortEvents.vbproj" -nologo -v q -o "$out"
 # Mono names another Mono process after its runtime binary, so the program is started by a copy
 # of the runtime that carries the name of the module it runs, and Form1_Load sees a copy already
-# running.
-cp "$(readlink -f "$(command -v mono)")" "$out/SerialPortEvents"
+# running. A copy that a running program executes is left as it is: it can't be overwritten, and
+# one put in its place would no longer be the running program's name.
+mono=$(readlink -f "$(command -v mono)")
+cmp -s "$mono" "$out/SerialPortEvents" || cp "$mono" "$out/SerialPortEvents"
