@@ -9,9 +9,9 @@ Partial Public Class Form1
 
     Private Sub FncOpenPort1()
 
-        ' Every exception below ends the method through the empty Catch, including a matched
-        ' device name with no "COM" in it (Mid with start 0 throws). Any title or tray text
-        ' already set stays as it was.
+        ' Every exception below ends the method in the Catch, including a matched device name
+        ' with no "COM" in it (Mid with start 0 throws) and a port that fails to open. Any title
+        ' or tray text already set stays as it was.
         Try
 
             ' Reset first so that a port found on an earlier call is not kept when no keypad is
@@ -113,7 +113,10 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-
+            ' A keypad whose port did not open counts as not plugged in, so Timer1_Tick tries it
+            ' again.
+            blIsKeyPadPluggedIn = SerialPort1.IsOpen
+            Label1.Text = ex.Message
         End Try
 
     End Sub
@@ -329,7 +332,9 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-
+            ' A port that did not open is tried again on the next tick.
+            blIsKeyPadPluggedIn = SerialPort1.IsOpen
+            Label1.Text = ex.Message
         End Try
 
 

@@ -8,7 +8,14 @@ Public Class KeypadLineTests
 
     <Fact>
     Public Sub Timer1FollowsTheKeypadBeingPluggedInAndUnplugged()
-        Using app As New KeyPadApp()
+        Using app As New KeyPadApp(blStart:=False)
+            ' Listed before its port is there: the port fails to open at the start and on a tick,
+            ' and is tried again on each tick until it opens.
+            File.WriteAllText(Path.Combine(app.Folder, "devices"), "Arduino Leonardo (COM8)" & vbLf)
+            app.Start()
+            KeyPadApp.Raise(app.Form.Timer1, "OnTick", EventArgs.Empty)
+            Assert.False(app.Form.SerialPort1.IsOpen)
+            Assert.NotEmpty(app.Form.Label1.Text)
             app.Keypad("plug", "COM8")
             KeyPadApp.Raise(app.Form.Timer1, "OnTick", EventArgs.Empty)
             Assert.EndsWith(" - KeyPad Connected on COM8", app.Form.Text)
