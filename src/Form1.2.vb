@@ -8,9 +8,9 @@ Partial Public Class Form1
     Private Sub doProcess()
         Try
             strBufferText = spBuffer
-            ' Only the text before the first CrLf is handled. If one read delivered several lines,
-            ' the later ones in spBuffer are dropped here. If there is no CrLf, IndexOf returns
-            ' -1, Substring throws, and the Catch shows a balloon.
+            ' Only the text before the first CrLf is handled; SerialPort1_DataReceived hands over
+            ' one line at a time. If there is no CrLf, IndexOf returns -1, Substring throws, and
+            ' the Catch shows a balloon.
             strBufferText = strBufferText.Substring(0, strBufferText.IndexOf(vbCrLf))
 
 
@@ -522,16 +522,18 @@ Partial Public Class Form1
                 ' a chunk does not trigger processing on its own; the text keeps building up until
                 ' a chunk happens to end on a line break.
                 If spDrLine.EndsWith(vbCrLf) Then
-                    ' TrimEnd(Cr) leaves the trailing vbCrLf in place, because the last character
-                    ' is Lf rather than Cr. doProcess depends on this: it cuts at IndexOf(vbCrLf),
-                    ' and if the CrLf were gone, Substring would get -1 and throw into its Catch.
-                    spBuffer = spDrLine.TrimEnd(ControlChars.Cr)
+                    ' One read can hold several lines, so each is handed to doProcess in turn,
+                    ' with the CrLf that doProcess cuts at.
+                    Dim strLines() As String = spDrLine.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
                     spDrLine = ""
 
                     ' DataReceived runs off the UI thread, so doProcess is marshalled over to
                     ' touch the controls. Invoke blocks until doProcess returns, so every Sleep in
                     ' doProcess holds up both the UI and further serial handling.
-                    Invoke(Sub() doProcess())
+                    For Each strLine As String In strLines
+                        spBuffer = strLine & vbCrLf
+                        Invoke(Sub() doProcess())
+                    Next
                 End If
 
             End If

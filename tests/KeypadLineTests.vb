@@ -33,16 +33,18 @@ Public Class KeypadLineTests
     End Sub
 
     <Fact>
-    Public Sub AButtonPressReadFromThePortMarksTheButtonAndRunsItsJobs()
+    Public Sub ButtonPressesReadFromThePortInOneReadMarkTheButtonsAndRunTheirJobs()
         Using app As New KeyPadApp(blStart:=False, strPlugIn:="COM9")
             app.Start()
             app.Program(1, "MMC10,20")
+            app.Program(2, "MMC30,40")
             app.Keypad("send", "COM9", "1a")
-            Assert.True(KeyPadApp.WaitFor(Function() app.Form.SerialPort1.BytesToRead >= 4))
+            app.Keypad("send", "COM9", "2a")
+            Assert.True(KeyPadApp.WaitFor(Function() app.Form.SerialPort1.BytesToRead >= 8))
             app.Invoke("SerialPort1_DataReceived", Nothing, Nothing)
-            Assert.Equal("Button 1 - Profile 1", app.Form.Label1.Text)
-            Assert.Equal(Color.Red, app.Form.Button1A.BackColor)
-            Assert.Equal({"SetCursorPos 10 20", "mouse_event 2 0 0 0", "mouse_event 4 0 0 0"}, app.WinApiLog())
+            Assert.Equal("Button 2 - Profile 1", app.Form.Label1.Text)
+            Assert.Equal(Color.Red, app.Form.Button2A.BackColor)
+            Assert.Equal({"SetCursorPos 10 20", "mouse_event 2 0 0 0", "mouse_event 4 0 0 0", "SetCursorPos 30 40", "mouse_event 2 0 0 0", "mouse_event 4 0 0 0"}, app.WinApiLog())
         End Using
     End Sub
 
