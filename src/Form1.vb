@@ -163,10 +163,11 @@ Partial Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' The close is cancelled whatever the CloseReason, so this handler never lets the form close.
-    ''' Only a path that ends the process some other way exits the application.
+    ''' Only a close by the user is cancelled. A Windows shutdown, a logoff or a close from the Task
+    ''' Manager lets the form close and the application exit.
     ''' </summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         'When the user presses the red X to close the application.
         'The application does not really close but instead goes to the system tray.
         e.Cancel = True

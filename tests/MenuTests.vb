@@ -148,7 +148,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub MinimizeAndTheWindowsXSendItToTheTray()
+    Public Sub MinimizeAndTheWindowsXSendItToTheTrayButAShutdownClosesIt()
         ' Restoring it (KeyPadProgramButtons, a balloon click) is not run here: under Mono a window
         ' restored from minimized never returns from its ShowInTaskbar change.
         Using app As New KeyPadApp()
@@ -159,6 +159,11 @@ Public Class MenuTests
             app.Form.Close()
             Assert.False(app.Form.IsDisposed)
             Assert.False(app.Form.Visible)
+
+            ' Windows shutting down closes it.
+            Dim eShutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+            KeyPadApp.Raise(app.Form, "OnFormClosing", eShutdown)
+            Assert.False(eShutdown.Cancel)
         End Using
     End Sub
 
