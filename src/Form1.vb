@@ -178,10 +178,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Every failing statement below is skipped silently and loading continues, so a port that
-        ' fails to open or a missing file leaves later steps running against that state with no
-        ' message.
-        On Error Resume Next
+        ' A failing statement below is reported at LoadError and loading continues with the next
+        ' statement, so a missing file or a failed write leaves later steps running against that
+        ' state.
+        On Error GoTo LoadError
         ' This stays "None" until a device model is detected.
         strModelNumber = "None"
         intPotRotationTest = 0
@@ -284,7 +284,11 @@ Partial Public Class Form1
         ' Focus goes to the text box so keyboard input from the keypad lands there, not on a
         ' button.
         TextBox1.Focus()
+        Exit Sub
 
+LoadError:
+        MessageBox.Show("An Error Occurred while starting: " & Err.Description, " An Error Occurred")
+        Resume Next
     End Sub
 
 End Class

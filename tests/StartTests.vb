@@ -30,7 +30,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub AShortSettingsFileIsReportedAndTheTwoFallbacksAreChecked()
+    Public Sub AShortSettingsFileIsReportedAndTheTwoFallbacksAreCheckedAndAShortBehaviourFileIsReported()
         Using app As New KeyPadApp(blStart:=False)
             Directory.CreateDirectory(Path.GetDirectoryName(app.AppDataFile("KeyPadSettings.ini")))
             File.WriteAllLines(app.AppDataFile("KeyPadSettings.ini"), {"## header", "ShowSystemTrayActionText=no", "AllowSynchronousSound=no"})
@@ -39,6 +39,14 @@ Public Class StartTests
             Assert.Contains("KeyPadSettings.ini", app.DialogText)
             Assert.True(app.Form.ShowSystemTrayActionTextToolStripMenuItem.Checked)
             Assert.True(app.Form.AllowSynchronouslyToolStripMenuItem.Checked)
+        End Using
+
+        Using app As New KeyPadApp(blStart:=False)
+            Directory.CreateDirectory(Path.GetDirectoryName(app.AppDataFile("KeyPadButtonBehavior.ini")))
+            File.WriteAllLines(app.AppDataFile("KeyPadButtonBehavior.ini"), {"## header", "Button1AType=shor"})
+            app.AnswerDialog("OK")
+            app.Start()
+            Assert.Contains("An Error Occurred while starting", app.DialogText)
         End Using
     End Sub
 
