@@ -304,6 +304,8 @@ Partial Public Class Form1
         strStatusLength = Space(128)
         strSong = "status song length"
         mciSendString(strSong, strStatusLength, 128, 0)
+        ' The alias is closed so that the next call can open its file under the same name.
+        mciSendString("close song", "", 0, 0)
         Return Convert.ToInt32(Trim(strStatusLength)) \ 1000
     End Function
 

@@ -1,7 +1,8 @@
 /* Stand-in for the Windows winmm.dll, built as libwinmm.so beside the program so that Mono finds
    it. mciSendStringA appends each command to the log that WINAPI_STUB_LOG names and reports
-   success. It remembers the file each alias opened, and answers "status <alias> length" with
-   that WAV file's length in milliseconds, read from its header. No sound is played. */
+   success. It remembers the file each alias opened until "close <alias>", refuses to open an
+   alias that is already open, and answers "status <alias> length" with that WAV file's length
+   in milliseconds, read from its header. No sound is played. */
 #include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -23,12 +24,12 @@ static void stub_log(const char *command)
     fclose(log);
 }
 
-static const char *file_of(const char *alias)
+static int index_of(const char *alias)
 {
-    for (int i = alias_count - 1; i >= 0; i--)
+    for (int i = 0; i < alias_count; i++)
         if (strcmp(alias_names[i], alias) == 0)
-            return alias_files[i];
-    return NULL;
+            return i;
+    return -1;
 }
 
 /* Length in milliseconds of a RIFF WAVE file: data bytes * 1000 / bytes per second. */
@@ -72,12 +73,19 @@ int mciSendStringA(const char *command, char *result, unsigned int result_length
         const char *named = strstr(command, " alias ");
         if (end == NULL || named == NULL || alias_count == MAX_ALIASES)
             return 0;
+        if (index_of(named + 7) >= 0)
+            return 289; /* MCIERR_DUPLICATE_ALIAS */
         snprintf(alias_names[alias_count], sizeof alias_names[0], "%s", named + 7);
         snprintf(alias_files[alias_count], sizeof alias_files[0], "%.*s", (int)(end - command - 6), command + 6);
         alias_count++;
+    } else if (sscanf(command, "close %63s", alias) == 1 && index_of(alias) >= 0) {
+        int i = index_of(alias);
+        alias_count--;
+        memcpy(alias_names[i], alias_names[alias_count], sizeof alias_names[0]);
+        memcpy(alias_files[i], alias_files[alias_count], sizeof alias_files[0]);
     } else if (sscanf(command, "status %63s length", alias) == 1 && result != NULL) {
-        const char *file = file_of(alias);
-        long length = file ? wav_length_ms(file) : -1;
+        int i = index_of(alias);
+        long length = i >= 0 ? wav_length_ms(alias_files[i]) : -1;
         if (length < 0)
             return 263; /* MCIERR_INVALID_DEVICE_NAME */
         snprintf(result, result_length, "%ld", length);
