@@ -119,11 +119,14 @@ Partial Public Class Form1
 
                             Dim p As ProcessStartInfo = New ProcessStartInfo()
                             p.FileName = Application.StartupPath & "\nircmd.exe"
-                            p.Arguments = "setsysvolume " & CStr(intPOTnew) & " &&" & " mutesysvolume 0"
+                            p.Arguments = "setsysvolume " & CStr(intPOTnew)
                             p.WindowStyle = ProcessWindowStyle.Hidden
                             p.CreateNoWindow = True
-                            ' A new NirCmd process is started for every knob message, so fast
-                            ' turning launches many processes.
+                            ' New NirCmd processes are started for every knob message, so fast
+                            ' turning launches many processes. NirCmd runs one command a start,
+                            ' so the unmute is a second start.
+                            Process.Start(p)
+                            p.Arguments = "mutesysvolume 0"
                             Process.Start(p)
 
                         End If
@@ -200,9 +203,11 @@ Partial Public Class Form1
 
                             Dim p As ProcessStartInfo = New ProcessStartInfo()
                             p.FileName = Application.StartupPath & "\nircmd.exe"
-                            p.Arguments = "setsysvolume " & CStr(intPOTnew) & " &&" & " mutesysvolume 0"
+                            p.Arguments = "setsysvolume " & CStr(intPOTnew)
                             p.WindowStyle = ProcessWindowStyle.Hidden
                             p.CreateNoWindow = True
+                            Process.Start(p)
+                            p.Arguments = "mutesysvolume 0"
                             Process.Start(p)
 
                         End If

@@ -115,7 +115,8 @@ Public Class KeypadLineTests
             app.Receive("KNOB:50")
             Assert.Equal("Knob = 50", app.Form.Label1.Text)
             Assert.True(KeyPadApp.WaitFor(Function() app.WinApiLog().Length = 2))
-            Assert.Equal({"nircmd setsysvolume 32768", "nircmd mutesysvolume 0"}, app.WinApiLog())
+            ' NirCmd is started once for each command, and the two may finish in either order.
+            Assert.Equal({"nircmd mutesysvolume 0", "nircmd setsysvolume 32768"}, app.WinApiLog().OrderBy(Function(l) l))
         End Using
     End Sub
 

@@ -1,20 +1,17 @@
-' Stand-in for NirCmd (nircmd.exe), which sets the system volume on Windows. It takes the
-' commands it is given, separated by "&&", and appends each of them ("setsysvolume 32768",
-' "mutesysvolume 0") to the log that WINAPI_STUB_LOG names.
+' Stand-in for NirCmd (nircmd.exe), which sets the system volume on Windows. It runs the one
+' command it is given ("setsysvolume 32768", "mutesysvolume 0") by appending it to the log that
+' WINAPI_STUB_LOG names.
 Imports System.IO
 
 Module NirCmd
 
     Function Main(ByVal args As String()) As Integer
         Dim strLog As String = Environment.GetEnvironmentVariable("WINAPI_STUB_LOG")
-        For Each strCommand As String In String.Join(" ", args).Split(New String() {"&&"}, StringSplitOptions.RemoveEmptyEntries)
-            Dim strWords() As String = strCommand.Trim().Split(" "c)
-            If strWords(0) <> "setsysvolume" AndAlso strWords(0) <> "mutesysvolume" Then
-                Console.Error.WriteLine("nircmd stand-in: unknown command " & strWords(0))
-                Return 1
-            End If
-            If Not String.IsNullOrEmpty(strLog) Then File.AppendAllText(strLog, "nircmd " & strCommand.Trim() & vbLf)
-        Next
+        If args.Length = 0 OrElse (args(0) <> "setsysvolume" AndAlso args(0) <> "mutesysvolume") Then
+            Console.Error.WriteLine("nircmd stand-in: unknown command " & String.Join(" ", args))
+            Return 1
+        End If
+        If Not String.IsNullOrEmpty(strLog) Then File.AppendAllText(strLog, "nircmd " & String.Join(" ", args) & vbLf)
         Return 0
     End Function
 
