@@ -332,7 +332,7 @@ Partial Public Class Form1
                 MessageBox.Show("Backed Up file KeyPadActions.ini to (" & SaveFileDialog1.FileName & ")", "Action File Backed Up")
             End If
         Catch ex As Exception
-
+            MessageBox.Show("An Error Occurred: " & ex.Message, " An Error Occurred")
         End Try
     End Sub
 

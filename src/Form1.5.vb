@@ -61,7 +61,7 @@ Partial Public Class Form1
                 MessageBox.Show("Backed Up file KeyPadSettings.ini to (" & SaveFileDialog1.FileName & ")", "Settings File Backed Up")
             End If
         Catch ex As Exception
-
+            MessageBox.Show("An Error Occurred: " & ex.Message, " An Error Occurred")
         End Try
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class Form1
                 MessageBox.Show("Backed Up file KeyPadButtonBehavior.ini to (" & SaveFileDialog1.FileName & ")", "Button Behavior File Backed Up")
             End If
         Catch ex As Exception
-
+            MessageBox.Show("An Error Occurred: " & ex.Message, " An Error Occurred")
         End Try
     End Sub
 
