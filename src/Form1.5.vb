@@ -184,7 +184,7 @@ Partial Public Class Form1
             If String.IsNullOrWhiteSpace(userInput) Then
                 Return
 
-            ElseIf IsNumeric(userInput) = True Then
+            ElseIf IsNumeric(userInput) = True AndAlso CDbl(userInput) >= 1 AndAlso CDbl(userInput) <= Integer.MaxValue \ 1000 Then
                 strMouseJiggler = userInput
                 ActivateMouseJigglerToolStripMenuItem.Text = "Activate Mouse Jiggler - " & strMouseJiggler & " Second Timer"
 
@@ -198,7 +198,7 @@ Partial Public Class Form1
                 lines(3) = "MouseJigglerSeconds=" & userInput
                 File.WriteAllLines(settingsFilePath, lines)
             Else
-                MessageBox.Show("The text you entered is not a number. Try again by entering a numerical value.", "Input Error")
+                MessageBox.Show("The text you entered is not a number of seconds from 1 to " & Integer.MaxValue \ 1000 & ". Try again by entering a numerical value.", "Input Error")
             End If
         Catch ex As Exception
             MessageBox.Show("An Error Occurred: " & ex.Message & " You have an older version of a KeyPad settings file. Delete the following application settings file and relaunch this app: " & Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "KeyPad Macro Manager\KeyPadSettings.ini"), " An Error Occurred")
