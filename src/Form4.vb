@@ -92,7 +92,8 @@ Public Class Form4
                 'If this is the delay field
                 If strLineNumberToGet = "16" Then
                     ' NumericUpDown throws for values outside its 50 to 3000 range. The Catch
-                    ' below reports that.
+                    ' below reports that. An empty delay falls back to 50, as in the down branch.
+                    If Len(strCurrentSetting) = 0 Then strCurrentSetting = "50"
                     NumericUpDown1.Value = CDec(strCurrentSetting)
                 End If
 
