@@ -78,11 +78,13 @@ int mciSendStringA(const char *command, char *result, unsigned int result_length
         snprintf(alias_names[alias_count], sizeof alias_names[0], "%s", named + 7);
         snprintf(alias_files[alias_count], sizeof alias_files[0], "%.*s", (int)(end - command - 6), command + 6);
         alias_count++;
-    } else if (sscanf(command, "close %63s", alias) == 1 && index_of(alias) >= 0) {
+    } else if (sscanf(command, "close %63s", alias) == 1) {
         int i = index_of(alias);
-        alias_count--;
-        memcpy(alias_names[i], alias_names[alias_count], sizeof alias_names[0]);
-        memcpy(alias_files[i], alias_files[alias_count], sizeof alias_files[0]);
+        if (i >= 0) {
+            alias_count--;
+            memcpy(alias_names[i], alias_names[alias_count], sizeof alias_names[0]);
+            memcpy(alias_files[i], alias_files[alias_count], sizeof alias_files[0]);
+        }
     } else if (sscanf(command, "status %63s length", alias) == 1 && result != NULL) {
         int i = index_of(alias);
         long length = i >= 0 ? wav_length_ms(alias_files[i]) : -1;
