@@ -90,12 +90,10 @@ Partial Public Class Form1
 
                     ' The first ReadLine skipped the "##" header, so this is line index 1, which
                     ' is Button1A in the layout written by
-                    ' FncCreateActionsINIForThisUserSinceItDoesNotExist.
-                    Dim strReadLineResult As String = objCheckAppIniFile.ReadLine() 'reads the button a on the android card
-                    ' A line counts as programmed only when it is longer than APPCOMMAND_VOLUME_UP
-                    ' characters. An untouched default line such as "Button1A=" is 9 characters,
-                    ' so it shows orange only while that constant is 9 or more.
-                    If CBool(strReadLineResult.Length > APPCOMMAND_VOLUME_UP) = False Then
+                    ' FncCreateActionsINIForThisUserSinceItDoesNotExist. A line counts as
+                    ' programmed only when it is longer than 10 characters, so an untouched
+                    ' default line such as "Button1A=" shows orange.
+                    If objCheckAppIniFile.ReadLine().Length <= 10 Then
                         Button1A.BackColor = Drawing.Color.Orange
                         ToolTip1.SetToolTip(Button1A, "Not Programmed. Click here to program what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button1A.ForeColor = Drawing.Color.Black
@@ -104,7 +102,7 @@ Partial Public Class Form1
                         ToolTip1.SetToolTip(Button1A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button1A.ForeColor = Drawing.Color.White
                     End If
-                    If CBool(objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP) = True Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button2A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button2A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button2A.ForeColor = Drawing.Color.White
@@ -114,7 +112,7 @@ Partial Public Class Form1
                         Button2A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button3A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button3A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button3A.ForeColor = Drawing.Color.White
@@ -123,7 +121,7 @@ Partial Public Class Form1
                         ToolTip1.SetToolTip(Button3A, "Not Programmed. Click here to program what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button3A.ForeColor = Drawing.Color.Black
                     End If
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button4A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button4A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button4A.ForeColor = Drawing.Color.White
@@ -133,7 +131,7 @@ Partial Public Class Form1
                         Button4A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button5A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button5A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button5A.ForeColor = Drawing.Color.White
@@ -143,7 +141,7 @@ Partial Public Class Form1
                         Button5A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button6A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button6A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button6A.ForeColor = Drawing.Color.White
@@ -153,7 +151,7 @@ Partial Public Class Form1
                         Button6A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button7A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button7A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button7A.ForeColor = Drawing.Color.White
@@ -179,7 +177,7 @@ Partial Public Class Form1
 
                     ' Profile 2 lines colour the same Button1A to Button7A controls, because one
                     ' set of on-screen buttons shows whichever profile the toggle picture selects.
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button1A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button1A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button1A.ForeColor = Drawing.Color.White
@@ -188,7 +186,7 @@ Partial Public Class Form1
                         ToolTip1.SetToolTip(Button1A, "Not Programmed. Click here to program what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button1A.ForeColor = Drawing.Color.Black
                     End If
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button2A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button2A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button2A.ForeColor = Drawing.Color.White
@@ -198,7 +196,7 @@ Partial Public Class Form1
                         Button2A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button3A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button3A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button3A.ForeColor = Drawing.Color.White
@@ -207,7 +205,7 @@ Partial Public Class Form1
                         ToolTip1.SetToolTip(Button3A, "Not Programmed. Click here to program what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button3A.ForeColor = Drawing.Color.Black
                     End If
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button4A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button4A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button4A.ForeColor = Drawing.Color.White
@@ -217,7 +215,7 @@ Partial Public Class Form1
                         Button4A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button5A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button5A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button5A.ForeColor = Drawing.Color.White
@@ -227,7 +225,7 @@ Partial Public Class Form1
                         Button5A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button6A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button6A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button6A.ForeColor = Drawing.Color.White
@@ -237,7 +235,7 @@ Partial Public Class Form1
                         Button6A.ForeColor = Drawing.Color.Black
                     End If
 
-                    If objCheckAppIniFile.ReadLine().Length > APPCOMMAND_VOLUME_UP Then
+                    If objCheckAppIniFile.ReadLine().Length > 10 Then
                         Button7A.BackColor = Drawing.Color.Green
                         ToolTip1.SetToolTip(Button7A, "Programmed. Click here to reprogram what this button does on the physical usb keypad. notice the position of the toggle switch and the current Mode must be set to Live USB.")
                         Button7A.ForeColor = Drawing.Color.White
