@@ -362,7 +362,7 @@ Partial Public Class Form1
         ' the last one ends in front. No matches means nothing happens.
         For Each p As System.Diagnostics.Process In processes
             SetForegroundWindow(p.MainWindowHandle)
-            ShowWindowAsync(p.MainWindowHandle, 9)
+            ShowWindowAsync(p.MainWindowHandle, SW_RESTORE)
         Next
 
     End Sub
