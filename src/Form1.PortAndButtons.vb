@@ -343,9 +343,8 @@ Partial Public Class Form1
 
     Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As EventArgs) Handles NotifyIcon1.BalloonTipClicked
 
-        ' WindowState is converted to Boolean. Normal is 0 and so counts as False, while Minimized
-        ' or Maximized counts as True and restores the window.
-        If Me.WindowState Then
+        ' A minimized or maximized window is restored to normal.
+        If Me.WindowState <> FormWindowState.Normal Then
 
             Me.Visible = True
             Me.WindowState = FormWindowState.Normal
