@@ -53,10 +53,9 @@ Partial Public Class Form1
 
                         If blTurnPOTUp Then
                             Dim strPOTup As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTupAlias, strDJScratchForwardFile)
-                            ' The return buffers are empty strings, not Nothing: Mono copies a buffer back
-                            ' by its length after the call and throws on Nothing.
-                            Dim strPOTup2 As String = ""
-                            mciSendString(strPOTup, strPOTup2, 0, 0)
+                            ' The return buffers are passed as empty strings, not Nothing: Mono copies a
+                            ' buffer back by its length after the call and throws on Nothing.
+                            mciSendString(strPOTup, "", 0, 0)
 
                             ' The checked menu item picks random start points. Otherwise the start
                             ' point follows the knob position.
@@ -66,15 +65,13 @@ Partial Public Class Form1
                                 ' is 1000..9000 ms. A length of 1 always gives 1. A length below 1
                                 ' makes Next throw, which lands in the knob balloon.
                                 Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(random.Next(1, intDJScratchForwardFileLength) * 1000L)
-                                Dim strPOTup4 As String = ""
-                                mciSendString(strPOTup3, strPOTup4, 0, 0)
+                                mciSendString(strPOTup3, "", 0, 0)
                             Else
                                 ' The result of map is taken as seconds and multiplied by 1000 to
                                 ' give milliseconds, which is MCI's default time format for "play
                                 ' from".
-                                Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchForwardFileLength).ToString()) * 1000)
-                                Dim strPOTup4 As String = ""
-                                mciSendString(strPOTup3, strPOTup4, 0, 0)
+                                Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(map(intPotValue, 0, 100, 1, intDJScratchForwardFileLength) * 1000L)
+                                mciSendString(strPOTup3, "", 0, 0)
                             End If
 
                             ' The scratch clip is allowed to play for intToggleUpDJSleepTime
@@ -82,27 +79,22 @@ Partial Public Class Form1
                             ' thread, the window is frozen for that time on every knob message.
                             Threading.Thread.Sleep(intToggleUpDJSleepTime)
                             Dim strPOTupOff As String = "close " & IntmciSendStringPOTdownAlias
-                            Dim strPOTupOffsucks2 As String = ""
-                            mciSendString(strPOTupOff, strPOTupOffsucks2, 0, 0)
+                            mciSendString(strPOTupOff, "", 0, 0)
                         Else
                             Dim strPOTdown As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTdownAlias, strDJScratchReverseFile)
-                            Dim strPOTdown2 As String = ""
-                            mciSendString(strPOTdown, strPOTdown2, 0, 0)
+                            mciSendString(strPOTdown, "", 0, 0)
 
                             If DJScratchingRadomEntryPointsToolStripMenuItem.Checked Then
                                 Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(random.Next(1, intDJScratchReverseFileLength) * 1000L)
-                                Dim strPOTdown4 As String = ""
-                                mciSendString(strPOTdown3, strPOTdown4, 0, 0)
+                                mciSendString(strPOTdown3, "", 0, 0)
                             Else
-                                Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchReverseFileLength).ToString()) * 1000)
-                                Dim strPOTdown4 As String = ""
-                                mciSendString(strPOTdown3, strPOTdown4, 0, 0)
+                                Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(map(intPotValue, 0, 100, 1, intDJScratchReverseFileLength) * 1000L)
+                                mciSendString(strPOTdown3, "", 0, 0)
                             End If
 
                             Threading.Thread.Sleep(intToggleUpDJSleepTime)
                             Dim strPOTdownOff As String = "close " & IntmciSendStringPOTupAlias
-                            Dim strPOTdownOffsucks2 As String = ""
-                            mciSendString(strPOTdownOff, strPOTdownOffsucks2, 0, 0)
+                            mciSendString(strPOTdownOff, "", 0, 0)
                         End If
                     Else
 
@@ -157,42 +149,34 @@ Partial Public Class Form1
 
                         If blTurnPOTUp Then
                             Dim strPOTup As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTupAlias, strDJScratchForwardFile)
-                            Dim strPOTup2 As String = ""
-                            mciSendString(strPOTup, strPOTup2, 0, 0)
+                            mciSendString(strPOTup, "", 0, 0)
 
                             If DJScratchingRadomEntryPointsToolStripMenuItem.Checked Then
                                 Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(random.Next(1, intDJScratchForwardFileLength) * 1000L)
-                                Dim strPOTup4 As String = ""
-                                mciSendString(strPOTup3, strPOTup4, 0, 0)
+                                mciSendString(strPOTup3, "", 0, 0)
                             Else
-                                Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchForwardFileLength).ToString()) * 1000)
-                                Dim strPOTup4 As String = ""
-                                mciSendString(strPOTup3, strPOTup4, 0, 0)
+                                Dim strPOTup3 As String = "play " & IntmciSendStringPOTupAlias & " from " & CStr(map(intPotValue, 0, 100, 1, intDJScratchForwardFileLength) * 1000L)
+                                mciSendString(strPOTup3, "", 0, 0)
                             End If
 
                             Threading.Thread.Sleep(intToggleDownDJSleepTime)
                             Dim strPOTupOff As String = "close " & IntmciSendStringPOTdownAlias
-                            Dim strPOTupOffsucks2 As String = ""
-                            mciSendString(strPOTupOff, strPOTupOffsucks2, 0, 0)
+                            mciSendString(strPOTupOff, "", 0, 0)
                         Else
                             Dim strPOTdown As String = String.Format("open ""{0}"" type mpegvideo alias " & IntmciSendStringPOTdownAlias, strDJScratchReverseFile)
-                            Dim strPOTdown2 As String = ""
-                            mciSendString(strPOTdown, strPOTdown2, 0, 0)
+                            mciSendString(strPOTdown, "", 0, 0)
 
                             If DJScratchingRadomEntryPointsToolStripMenuItem.Checked Then
                                 Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(random.Next(1, intDJScratchReverseFileLength) * 1000L)
-                                Dim strPOTdown4 As String = ""
-                                mciSendString(strPOTdown3, strPOTdown4, 0, 0)
+                                mciSendString(strPOTdown3, "", 0, 0)
                             Else
-                                Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(CDbl(map(intPotValue, 0, 100, 1, intDJScratchReverseFileLength).ToString()) * 1000)
-                                Dim strPOTdown4 As String = ""
-                                mciSendString(strPOTdown3, strPOTdown4, 0, 0)
+                                Dim strPOTdown3 As String = "play " & IntmciSendStringPOTdownAlias & " from " & CStr(map(intPotValue, 0, 100, 1, intDJScratchReverseFileLength) * 1000L)
+                                mciSendString(strPOTdown3, "", 0, 0)
                             End If
 
                             Threading.Thread.Sleep(intToggleDownDJSleepTime)
                             Dim strPOTdownOff As String = "close " & IntmciSendStringPOTupAlias
-                            Dim strPOTdownOffsucks2 As String = ""
-                            mciSendString(strPOTdownOff, strPOTdownOffsucks2, 0, 0)
+                            mciSendString(strPOTdownOff, "", 0, 0)
                         End If
                     Else
                         If IO.File.Exists(Application.StartupPath & "\nircmd.exe") Then
