@@ -297,7 +297,7 @@ Partial Public Class Form1
         Dim strStatusLength As String
         Dim strSong As String
         strSong = "open " & strQuotedMp3Command & " alias song"
-        strStatusLength = CStr(0)
+        strStatusLength = "0"
         mciSendString(strSong, strStatusLength, 0, 0)
         ' The buffer is pre-filled with 128 spaces so MCI has room to write, and Trim strips the
         ' unused padding before parsing.
@@ -315,7 +315,7 @@ Partial Public Class Form1
     ''' fit in Integer, and fromHigh must differ from fromLow, or an OverflowException is thrown.
     ''' </summary>
     Private Function map(ByVal value As Integer, ByVal fromLow As Integer, ByVal fromHigh As Integer, ByVal toLow As Integer, ByVal toHigh As Integer) As Integer
-        Return CInt(CDbl(((value - fromLow) * (toHigh - toLow))) / CDbl((fromHigh - fromLow)) + CDbl(toLow))
+        Return CInt((value - fromLow) * (toHigh - toLow) / (fromHigh - fromLow) + toLow)
     End Function
 
     Private Sub DJScratchingRadomEntryPointsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DJScratchingRadomEntryPointsToolStripMenuItem.Click
