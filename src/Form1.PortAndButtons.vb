@@ -28,11 +28,9 @@ Partial Public Class Form1
 
                 If InStr(Device("Name"), "Arduino Leonardo", vbTextCompare) > 0 Then
 
-                    ' strPortName briefly holds the 1-based position of "COM" as text, and Mid
-                    ' converts it back to a number. For "Arduino Leonardo (COM5)" the position is
-                    ' 19, Mid gives "COM5)", and dropping the last character leaves "COM5".
-                    strPortName = InStr(Device("Name"), "COM", vbTextCompare)
-                    strPortName = Mid(Device("Name"), strPortName)
+                    ' The port name starts at "COM". For "Arduino Leonardo (COM5)" Mid gives
+                    ' "COM5)", and dropping the last character leaves "COM5".
+                    strPortName = Mid(Device("Name"), InStr(Device("Name"), "COM", vbTextCompare))
 
                     strPortName = strPortName.Substring(0, strPortName.Length - 1)
 
@@ -219,8 +217,7 @@ Partial Public Class Form1
 
                 If InStr(Device("Name"), "Arduino Leonardo", vbTextCompare) > 0 Then
 
-                    strPortName = InStr(Device("Name"), "COM", vbTextCompare)
-                    strPortName = Mid(Device("Name"), strPortName)
+                    strPortName = Mid(Device("Name"), InStr(Device("Name"), "COM", vbTextCompare))
 
                     strPortName = strPortName.Substring(0, strPortName.Length - 1)
 
