@@ -472,10 +472,10 @@ Partial Public Class Form1
     End Sub
     Private Sub FncReadSettingsINIFile()
         'read the INI file here
-        Dim blReadAppTextActionsInTray As String = ""
-        Dim blSynchronousAudioPlay As String = ""
-        Dim intDJScratchMode As String = ""
-        Dim blSupressMessageboxesOnSaveJob As String = ""
+        Dim strReadAppTextActionsInTray As String = ""
+        Dim strSynchronousAudioPlay As String = ""
+        Dim strDJScratchMode As String = ""
+        Dim strSupressMessageboxesOnSaveJob As String = ""
         Try
             ' Values are read by position, one per line after the header, not by key. The file
             ' must keep the order written by FncCreateSettingsINIForThisUser.
@@ -483,17 +483,17 @@ Partial Public Class Form1
                 'Line 1 for when ini created
                 objCheckAppIniFile.ReadLine()
 
-                blReadAppTextActionsInTray = objCheckAppIniFile.ReadLine()
+                strReadAppTextActionsInTray = objCheckAppIniFile.ReadLine()
 
 
                 ' Each value is cut off after a fixed prefix length. "ShowSystemTrayActionText="
                 ' is 25 characters, so "ShowSystemTrayActionText=yes".Substring(25) gives "yes".
                 ' Trim runs first so leading spaces do not shift the offset. Renaming a key means
                 ' changing its offset here too.
-                blReadAppTextActionsInTray = blReadAppTextActionsInTray.Trim.Substring(25)
+                strReadAppTextActionsInTray = strReadAppTextActionsInTray.Trim.Substring(25)
 
 
-                blSynchronousAudioPlay = objCheckAppIniFile.ReadLine().Trim.Substring(22)
+                strSynchronousAudioPlay = objCheckAppIniFile.ReadLine().Trim.Substring(22)
 
 
                 'This is the mouse jiggler value
@@ -501,7 +501,7 @@ Partial Public Class Form1
                 strMouseJiggler = strMouseJiggler.Trim.Substring(20)
 
                 'DJ scratching mode
-                intDJScratchMode = objCheckAppIniFile.ReadLine().Trim.Substring(18)
+                strDJScratchMode = objCheckAppIniFile.ReadLine().Trim.Substring(18)
 
                 strDJScratchForwardFile = objCheckAppIniFile.ReadLine()
                 strDJScratchForwardFile = strDJScratchForwardFile.Trim.Substring(24)
@@ -511,7 +511,7 @@ Partial Public Class Form1
                 ' "SuppressMessageBoxesOnButtonProgrammingWindow=" is 46 characters. A line
                 ' shorter than its prefix makes Substring throw, which ends the read in the Catch
                 ' below.
-                blSupressMessageboxesOnSaveJob = objCheckAppIniFile.ReadLine().Trim.Substring(46)
+                strSupressMessageboxesOnSaveJob = objCheckAppIniFile.ReadLine().Trim.Substring(46)
 
 
             End Using
@@ -525,19 +525,19 @@ Partial Public Class Form1
             End If
             ' The seconds value is shown as read, without parsing.
             ActivateMouseJigglerToolStripMenuItem.Text = "Activate Mouse Jiggler - " & strMouseJiggler & " Second Timer"
-            If LCase(blReadAppTextActionsInTray) = "yes" Then
+            If LCase(strReadAppTextActionsInTray) = "yes" Then
                 ShowSystemTrayActionTextToolStripMenuItem.Checked = True
             Else
                 ShowSystemTrayActionTextToolStripMenuItem.Checked = False
             End If
-            If LCase(blSynchronousAudioPlay) = "yes" Then
+            If LCase(strSynchronousAudioPlay) = "yes" Then
                 AllowSynchronouslyToolStripMenuItem.Checked = True
             Else
                 AllowSynchronouslyToolStripMenuItem.Checked = False
             End If
             ' Any value other than "random", in any case, selects mapped mode, so exactly one of
             ' the two items ends up checked.
-            If LCase(intDJScratchMode) = "random" Then
+            If LCase(strDJScratchMode) = "random" Then
                 DJScratchingRadomEntryPointsToolStripMenuItem.Checked = True
                 DJScratchingMappedToolStripMenuItem.Checked = False
             Else
@@ -545,7 +545,7 @@ Partial Public Class Form1
                 DJScratchingRadomEntryPointsToolStripMenuItem.Checked = False
             End If
 
-            If LCase(blSupressMessageboxesOnSaveJob) = "yes" Then
+            If LCase(strSupressMessageboxesOnSaveJob) = "yes" Then
                 SupressSaveJobMessagesToolStripMenuItem.Checked = True
             Else
                 SupressSaveJobMessagesToolStripMenuItem.Checked = False
