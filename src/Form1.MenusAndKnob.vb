@@ -241,12 +241,12 @@ Partial Public Class Form1
         Try
             Dim intCounter As Integer = 0
             Dim strBaseAppdataPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-            Using objStreamReaderButtonBehavior As New StreamReader(strBaseAppdataPath & "\KeyPad Macro Manager\KeyPadActions.ini", False)
+            Using objStreamReaderActions As New StreamReader(strBaseAppdataPath & "\KeyPad Macro Manager\KeyPadActions.ini", False)
                 Do Until intCounter >= strLineNumberToGet
-                    strLine = objStreamReaderButtonBehavior.ReadLine()
+                    strLine = objStreamReaderActions.ReadLine()
                     intCounter += 1
                 Loop
-                strLine = objStreamReaderButtonBehavior.ReadLine()
+                strLine = objStreamReaderActions.ReadLine()
                 Select Case strLineNumberToGet
                     Case "15"
                         ' The prefix lengths 16 and 19 are fixed per line, so the value must start
