@@ -322,7 +322,7 @@ Partial Public Class Form1
         UpdateDJScratchingEntryType("random")
     End Sub
 
-    Private Sub DJScratchingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DJScratchingMappedToolStripMenuItem.Click
+    Private Sub DJScratchingMappedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DJScratchingMappedToolStripMenuItem.Click
         UpdateDJScratchingEntryType("mapped")
     End Sub
 
