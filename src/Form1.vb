@@ -220,7 +220,7 @@ Partial Public Class Form1
         End If
 
 
-        ' 1. Read the INI file on startup
+        ' Read the INI file on startup
         FncReadSettingsINIFile()
 
         intTimerCounter = 0
