@@ -107,7 +107,7 @@ Partial Public Class Form1
                             ' This scales the 0..100 knob value onto NirCmd's 0..65535 volume
                             ' range. For example, 50 gives 32767.5, which Convert.ToInt32 rounds
                             ' to even, giving 32768. A value of 100 gives 65535.
-                            Dim intPOTnew As Integer = Convert.ToInt32((CDec(65535) * Convert.ToDecimal(intPotValue / 100)))
+                            Dim intPOTnew As Integer = Convert.ToInt32(65535D * intPotValue / 100)
 
                             Dim p As ProcessStartInfo = New ProcessStartInfo()
                             p.FileName = Application.StartupPath & "\nircmd.exe"
@@ -183,7 +183,7 @@ Partial Public Class Form1
 
                             intPotValue = CInt(Mid(strBufferText, 6))
 
-                            Dim intPOTnew As Integer = Convert.ToInt32((CDec(65535) * Convert.ToDecimal(intPotValue / 100)))
+                            Dim intPOTnew As Integer = Convert.ToInt32(65535D * intPotValue / 100)
 
                             Dim p As ProcessStartInfo = New ProcessStartInfo()
                             p.FileName = Application.StartupPath & "\nircmd.exe"
