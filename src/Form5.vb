@@ -31,9 +31,9 @@ Public Class Form5
 
     Private Sub Form5_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim tooltipTextForArguments As String = "To provide command-line arguments for the selected file, enter them in this field." &
-    Chr(13) & Chr(10) & "Arguments are additional options or parameters that can modify the behavior of the file when it is executed." &
-    Chr(13) & Chr(10) & "Separate multiple arguments with spaces, and enclose arguments containing spaces or special characters in double quotes (e.g. argument1 -option " & Chr(34) & "argument with spaces" & Chr(34) & " -flag)." &
-    Chr(13) & Chr(10) & "Please refer to the documentation or user manual for the selected file to determine which arguments are available and how they should be formatted."
+    vbCrLf & "Arguments are additional options or parameters that can modify the behavior of the file when it is executed." &
+    vbCrLf & "Separate multiple arguments with spaces, and enclose arguments containing spaces or special characters in double quotes (e.g. argument1 -option " & Chr(34) & "argument with spaces" & Chr(34) & " -flag)." &
+    vbCrLf & "Please refer to the documentation or user manual for the selected file to determine which arguments are available and how they should be formatted."
         ToolTip1.SetToolTip(TextBox2, tooltipTextForArguments) ' Add tooltip to TextBox
         ' The item text itself is saved as the third field of the entry, so renaming an item
         ' changes what gets stored.
